@@ -22,12 +22,12 @@ Public Class frmFileList
         ' recursion, then objNode steps back to bridator Parent. At the top level Parent is
         ' Nothing, so the next folder lands at the root again.
         For Each objFolder As DirectoryInfo In objFolders
-            strDir = objFolder.ToString
+            strDir = objFolder.Name
             If objNode Is Nothing Then
-                objNode = objTreeView.Nodes.Add(objFolder.ToString)
+                objNode = objTreeView.Nodes.Add(objFolder.Name)
                 objNode.Tag = "" 'Name of folders do not need path associated with them
             Else
-                objNode = objNode.Nodes.Add(objFolder.ToString)
+                objNode = objNode.Nodes.Add(objFolder.Name)
                 objNode.Tag = "" 'Name of folders do not need path associated with them
             End If
 
@@ -45,7 +45,7 @@ Public Class frmFileList
         objFiles = (New DirectoryInfo(strRootFolder)).GetFiles()
         If objFiles.Length > 0 Then
             For Each objFile As FileInfo In objFiles
-                strFile = objFile.ToString
+                strFile = objFile.Name
                 blnIncludeFile = True
                 ' A claim type of 0 means no filter. Any other value keeps only files whose
                 ' ClaimFileType matches.

@@ -1502,8 +1502,8 @@ PopulateUploadFileDataBad:
 
     strParams = ""
     ' "e" extracts without folder paths, "-y" answers yes to prompts, and "-o" sets the temp
-    ' folder as the target.
-    strParams = "e " & Chr(34) & strFileName & Chr(34) & " -y" & " -o" & Chr(34) & strTempFilesFolder & Chr(34)
+    ' folder as the target. 7-Zip takes the paths with the system's own separator.
+    strParams = Replace("e " & Chr(34) & strFileName & Chr(34) & " -y" & " -o" & Chr(34) & strTempFilesFolder & Chr(34), "\", IO.Path.DirectorySeparatorChar)
 
     objProcess = New System.Diagnostics.Process
     objProcess.StartInfo.FileName = str7ZipLocation
@@ -1631,6 +1631,7 @@ PopulateUploadFileDataBad:
 
   Private Sub itmExtractNOAReports_Click(sender As Object, e As EventArgs) Handles itmExtractNOAReports.Click
     itmExtractNOAReports.Checked = Not itmExtractNOAReports.Checked
+    blnExtractNOAReports = itmExtractNOAReports.Checked
     objMyINI.WriteInteger("OPTIONS", "ExtractNOAReports", itmExtractNOAReports.Checked)
   End Sub
 
@@ -1640,6 +1641,7 @@ PopulateUploadFileDataBad:
 
   Private Sub itmConvertNPI2EDICode_Click(sender As Object, e As EventArgs) Handles itmConvertNPI2EDICode.Click
     itmConvertNPI2EDICode.Checked = Not itmConvertNPI2EDICode.Checked
+    blnConvertNPI2EDICode = itmConvertNPI2EDICode.Checked
     objMyINI.WriteTrueBoolean("OPTIONS", "CONVERTNPI2EDICode", itmConvertNPI2EDICode.Checked)
   End Sub
 

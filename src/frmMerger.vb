@@ -1,5 +1,5 @@
 Imports System.IO
-Imports BRIDATORLibrary
+Imports ITSLibrary
 
 Public Class frmMerger
     Private strSourcePath As String = ""
@@ -110,7 +110,7 @@ Public Class frmMerger
         Call FILEIO_GetFileListing(strFolderName, strFileList, lngFileCount, "")
         For intFileIndex = 0 To lngFileCount - 1
             strFileName = Path.GetFileName(strFileList(intFileIndex))
-            If ClaimFileType(strFileList(intFileIndex)) = BRIDATORLibrary.Enum.ClaimType.Payment Then
+            If ClaimFileType(strFileList(intFileIndex)) = ITSLibrary.Enum.ClaimType.Payment Then
                 lstFileList.Items.Add(strFileName)
                 lstFileList.SetItemChecked(lstFileList.Items.Count - 1, True)
                 Call AddToPayerList(strFileList(intFileIndex))

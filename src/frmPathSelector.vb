@@ -13,13 +13,13 @@ Public Class frmPathSelector
 
         For Each objSubDir As DirectoryInfo In objSubDirs
 
-            strName = objSubDir.ToString()
+            strName = objSubDir.Name
 
             If objNode Is Nothing Then
-                objNode = objTreeView.Nodes.Add(objSubDir.ToString)
+                objNode = objTreeView.Nodes.Add(objSubDir.Name)
                 objNode.Tag = ""
             Else
-                objNode = objNode.Nodes.Add(objSubDir.ToString)
+                objNode = objNode.Nodes.Add(objSubDir.Name)
                 objNode.Tag = ""
             End If
 

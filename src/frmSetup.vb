@@ -1,5 +1,5 @@
-Imports BRIDATORLibrary.Encrypt
-Imports BRIDATORLibrary.Enum
+Imports ITSLibrary.Encrypt
+Imports ITSLibrary.Enum
 
 ''' <summary>
 ''' Edits one clearinghouse login. Load and Save branch the same way, and any value other than
@@ -117,6 +117,6 @@ Public Class frmSetup
             Exit Sub
         End If
         ' Tests the typed values, so a login can be checked before saving.
-        modBRIDATORCommunicator.ValidatePassword(txtUserID.Text, txtPassword.Text)
+        modITSCommunicator.ValidatePassword(txtUserID.Text, txtPassword.Text)
     End Sub
 End Class

@@ -304,7 +304,7 @@ ErrHandler:
             lngFolderCount = 0
         End If
         For Each objSubFolder In colSubFolders
-            strCurrentFolder = objSubFolder.ToString()
+            strCurrentFolder = objSubFolder.Name
             ' The array is resized on every item, so its upper bound stays lngFolderCount - 1. If
             ' nothing is found, a freshly created list keeps one empty slot with a count of 0.
             ReDim Preserve strFolderList(lngFolderCount)
@@ -340,7 +340,7 @@ ErrHandler:
         fsoEngine = New System.IO.DirectoryInfo(strRootFolder)
         colSubFolders = fsoEngine.GetDirectories()
         For Each objSubFolder In colSubFolders
-            strCurrentFolder = objSubFolder.ToString()
+            strCurrentFolder = objSubFolder.Name
             FILEIO_GetRecursiveFolderListing(strRootFolder & "\" & strCurrentFolder, strFolderList, lngFolderCount)
         Next
         ' The folder is read again after the recursion, and its direct children are appended only
@@ -348,7 +348,7 @@ ErrHandler:
         fsoEngine = New System.IO.DirectoryInfo(strRootFolder)
         colSubFolders = fsoEngine.GetDirectories()
         For Each objSubFolder In colSubFolders
-            strCurrentFolder = objSubFolder.ToString()
+            strCurrentFolder = objSubFolder.Name
             ReDim Preserve strFolderList(lngFolderCount)
             strFolderList(lngFolderCount) = strRootFolder & "\" & strCurrentFolder
             lngFolderCount = lngFolderCount + 1
@@ -409,7 +409,7 @@ ErrHandler:
         colFiles = CType((New System.IO.DirectoryInfo(strRootFolder)).GetFiles(), System.IO.FileInfo())
         If colFiles.Length > 0 Then
             For Each objFile In colFiles
-                strCurrentFile = objFile.ToString()
+                strCurrentFile = objFile.Name
                 If strFilter <> "" Then
                     blnNext = InStr(LCase(strCurrentFile), LCase(strFilter))
 
@@ -459,7 +459,7 @@ ErrHandler:
         colSubFolders = fsoEngine.GetDirectories()
 
         For Each objSubFolder In colSubFolders
-            strCurrentFolder = objSubFolder.ToString()
+            strCurrentFolder = objSubFolder.Name
             FILEIO_GetRecursiveFileListing(strRootFolder & "\" & strCurrentFolder, strFileList, lngFileCount, strFilter)
         Next
         colFiles = Nothing
@@ -467,7 +467,7 @@ ErrHandler:
         colFiles = CType((New System.IO.DirectoryInfo(strRootFolder)).GetFiles(), System.IO.FileInfo())
         If colFiles.Length > 0 Then
             For Each objFile In colFiles
-                strCurrentFile = objFile.ToString()
+                strCurrentFile = objFile.Name
                 blnWrite = False
                 If strFilter <> "" Then
                     ' The filter is a case-insensitive substring match on the file name, not a

@@ -358,8 +358,9 @@ ErrorHandler:
         ShowProcess("Extracting content from recvfile.zip...")
 
         ' "e" extracts all files without their folder paths, "-y" answers yes to every prompt, and
-        ' "-o" names the output folder with no space after the switch.
-        strParams = "e " & Chr(34) & strSourceFile & Chr(34) & " -y -o" & Chr(34) & strDestinationFolder & Chr(34)
+        ' "-o" names the output folder with no space after the switch. 7-Zip takes the paths with
+        ' the system's own separator.
+        strParams = Replace("e " & Chr(34) & strSourceFile & Chr(34) & " -y -o" & Chr(34) & strDestinationFolder & Chr(34), "\", IO.Path.DirectorySeparatorChar)
 
         objProcess = New Process
 

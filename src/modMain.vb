@@ -11,6 +11,24 @@ Module modMain
         intString = 2
     End Enum
 
+    ''' <summary>
+    ''' The file list's filter: a ClaimFileType value, or AllFiles for none.
+    ''' </summary>
+    Public Enum TypeOfFile
+        AllFiles = 0
+        MedicalClaimFiles = ITSLibrary.[Enum].ClaimType.MEDICAL
+        DentalClaimFiles = ITSLibrary.[Enum].ClaimType.DENTAL
+        UnknownFiles = ITSLibrary.[Enum].ClaimType.INVALID
+    End Enum
+
+    ''' <summary>
+    ''' How remittance folders are named, as intRemitFolderOption stores it.
+    ''' </summary>
+    Public Enum enumRemitFolderOption
+        rfoFULLDATE = 1
+        rfoWEEKLY = 2
+    End Enum
+
     Public Const strPelnomexITSLog As String = "PelnomexITSLog.txt"
     Public Const strReceiveZip As String = "recvfile.zip"
 
@@ -238,11 +256,11 @@ Module modMain
         ' The checks are not exclusive. When several identifiers appear, the last match in this
         ' order wins, so an ERA match always takes priority.
         If InStr(strTemp, "004010X097A1", vbBinaryCompare) > 0 Then
-            ClaimFileType = ITSLibrary.[Enum].ClaimType.MEDICAL
+            ClaimFileType = ITSLibrary.[Enum].ClaimType.DENTAL
         End If
 
         If InStr(strTemp, "004010X098A1", vbBinaryCompare) > 0 Then
-            ClaimFileType = ITSLibrary.[Enum].ClaimType.DENTAL
+            ClaimFileType = ITSLibrary.[Enum].ClaimType.MEDICAL
         End If
 
         If InStr(strTemp, "004010X096A1", vbBinaryCompare) > 0 Then
@@ -250,11 +268,11 @@ Module modMain
         End If
 
         If InStr(strTemp, "005010X224A2", vbBinaryCompare) > 0 Then
-            ClaimFileType = ITSLibrary.[Enum].ClaimType.MEDICAL
+            ClaimFileType = ITSLibrary.[Enum].ClaimType.DENTAL
         End If
 
         If InStr(strTemp, "005010X222A1", vbBinaryCompare) > 0 Then
-            ClaimFileType = ITSLibrary.[Enum].ClaimType.DENTAL
+            ClaimFileType = ITSLibrary.[Enum].ClaimType.MEDICAL
         End If
 
         If InStr(strTemp, "005010X223A2", vbBinaryCompare) > 0 Then
