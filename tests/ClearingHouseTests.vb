@@ -7,18 +7,18 @@ Imports ITSLibrary.Enum
 ''' </summary>
 Public Class ClearingHouseTests
 
-    Private Function DentalClaim(intSeCount As Integer) As String
+    Private Function DentalClaim(strText As String) As String
         NewProgramFolder()
         strDXCUserID = "office"
         strDXCPassword = MachineSpecificEncrypt("secret")
         Dim strClaim As String = Path.Combine(strUploadFilesFolder, "dental.txt")
-        File.WriteAllText(strClaim, Claim837("005010X224A2", intSeCount))
+        File.WriteAllText(strClaim, strText)
         Return strClaim
     End Function
 
     <Fact>
     Public Sub DentalClaimIsSentToDentalXChangeWithNewIdsAndAcknowledged()
-        Dim strClaim As String = DentalClaim(6)
+        Dim strClaim As String = DentalClaim(Claim837("005010X224A2"))
         Dim strAccount As String = AddAccount("DentalXChange", "office", "secret")
 
         Assert.True(HandleSubmitClaim(strClaim, SubmitTo.DentalXChange))
@@ -41,17 +41,28 @@ Public Class ClearingHouseTests
     End Sub
 
     <Fact>
-    Public Sub DentalClaimWithWrongSegmentCountIsHeldBack()
-        Dim strClaim As String = DentalClaim(7)
-        Dim strAccount As String = AddAccount("DentalXChange", "office", "secret")
+    Public Sub DentalClaimWithBrokenStructureIsHeldBackWithItsProblemsListed()
+        Dim strText As String = Claim837("005010X224A2", 7).Replace("CLM*PATIENT1*125.50", "CLM**12X.50").Replace("GE*1*1", "GE*2*1").Replace("IEA*1*000000001", "IEA*1*000000009")
+        Dim strClaim As String = DentalClaim(strText)
+        Dim strInbox As String = Path.Combine(AddAccount("DentalXChange", "office", "secret"), "Inbox")
+        Dim strProblems As String = Path.Combine(strUploadFilesFolder, "problem_837_detail.csv")
+
+        ' While the problem list is open elsewhere, nothing is checked or changed.
+        Using New FileStream(strProblems, FileMode.Create, FileAccess.Write, FileShare.None)
+            Assert.False(HandleSubmitClaim(strClaim, SubmitTo.DentalXChange))
+        End Using
+        Assert.Equal(0L, New FileInfo(strProblems).Length)
 
         Assert.False(HandleSubmitClaim(strClaim, SubmitTo.DentalXChange))
 
-        Assert.Equal(Claim837("005010X224A2", 7), File.ReadAllText(strClaim))
-        Assert.Empty(Directory.GetFiles(Path.Combine(strAccount, "Inbox")))
-        Dim strRows() As String = File.ReadAllLines(Path.Combine(strUploadFilesFolder, "problem_837_detail.csv"))
-        Assert.Equal(2, strRows.Length)
-        Assert.StartsWith("""0001"",""8"",""SE*7*0001"",""SE01", strRows(1))
+        Assert.Equal(strText, File.ReadAllText(strClaim))
+        Assert.Empty(Directory.GetFiles(strInbox))
+        Assert.Equal({"""Set Control Number"",""Segment Number"",""Segment"",""Problem""",
+                      """0001"",""7"",""CLM**12X.50***11:B:1*Y*A*Y*Y"",""CLM01 claim id is missing""",
+                      """0001"",""7"",""CLM**12X.50***11:B:1*Y*A*Y*Y"",""CLM02 charge is not numeric""",
+                      """0001"",""8"",""SE*7*0001"",""SE01 does not equal the segment count 6""",
+                      """"",""9"",""GE*2*1"",""GE01 does not equal the number of sets 1""",
+                      """"",""10"",""IEA*1*000000009"",""IEA02 does not equal ISA13 000000001"""}, File.ReadAllLines(strProblems))
     End Sub
 
     <Fact>

@@ -42,7 +42,7 @@ Namespace ITSSubmitter
                         End If
                 End Select
             Catch ex As Exception
-                Fail("500", "Server error: " & ex.Message)
+                Fail("1003", "Server error: " & ex.Message)
             Finally
                 SubmitOptions.ResetRequest()
             End Try
@@ -75,7 +75,7 @@ Namespace ITSSubmitter
             Dim strServer As String = Path.Combine("ClearingHouse", strPartnerFolders(SubmitOptions.SubmitTo))
             If SubmitOptions.UseTestServer Then strServer = Path.Combine(strServer, "Test")
             Log("Connecting to " & strServer & "...")
-            If Not File.Exists(Path.Combine(strServer, "accounts.txt")) Then Return Fail("503", "Unable to connect to the server")
+            If Not File.Exists(Path.Combine(strServer, "accounts.txt")) Then Return Fail("1000", "Unable to connect to the server")
 
             For Each strLine As String In File.ReadAllLines(Path.Combine(strServer, "accounts.txt"))
                 Dim strFields As String() = strLine.Split(","c).Select(Function(s) s.Trim()).ToArray()
