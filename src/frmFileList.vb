@@ -73,11 +73,13 @@ Public Class frmFileList
 
         If strRootFolder = strUploadFilesFolder Then
             'Upload files folder
+            itmToolsSeparator2.Visible = False
+            itmPerformArchive.Visible = False
         Else
             'Archive folders
+            itmToolsSeparator2.Visible = True
+            itmPerformArchive.Visible = True
         End If
-        itmToolsSeparator2.Visible = False
-        itmPerformArchive.Visible = False
 
 
         Cursor = Cursors.WaitCursor

@@ -136,9 +136,9 @@ Public Class frmFixOrderingProvider
         For intCount = 0 To intClaimListCount - 1
             'get segment info
             flgLineProcessed = False
-            ' Trim strips the line breaks between segments, so the output is one continuous line
+            ' The line breaks between segments are stripped, so the output is one continuous line
             ' separated only by "~".
-            strEDILine = Trim(vClaimList(intCount))
+            strEDILine = Trim(Replace(Replace(vClaimList(intCount), vbCr, ""), vbLf, ""))
 
             'CLM segments
             If InStr(strEDILine, "CLM*", vbTextCompare) = 1 Then

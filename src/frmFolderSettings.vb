@@ -126,6 +126,7 @@ Public Class frmFolderSettings
         ' The form has no control box, so Cancel and Save are the only ways out. blnDidCancel must
         ' be set before Dispose so the caller can read it once the dialog is gone.
         blnDidCancel = True
+        Me.Close()
         Me.Dispose()
 
     End Sub
@@ -135,6 +136,7 @@ Public Class frmFolderSettings
         If Me.CanSave Then
             blnDidCancel = False
             Me.HandleSaveRecord()
+            Me.Close()
             Me.Dispose()
         End If
 

@@ -253,8 +253,9 @@ Public Class frmMain
     Dim strData As String = ""
     If System.IO.File.Exists(strFileName) Then
       strData = System.IO.File.ReadAllText(strFileName)
-      strData = Replace(strData, "=-1", "=True")
-      strData = Replace(strData, "=0", "=False")
+      ' Only a whole value of -1 or 0 is an old-style flag; 0042 and the like stay as they are.
+      strData = System.Text.RegularExpressions.Regex.Replace(strData, "^([^=\r\n]*)=-1(?=\r?$)", "$1=True", System.Text.RegularExpressions.RegexOptions.Multiline)
+      strData = System.Text.RegularExpressions.Regex.Replace(strData, "^([^=\r\n]*)=0(?=\r?$)", "$1=False", System.Text.RegularExpressions.RegexOptions.Multiline)
       System.IO.File.WriteAllText(strFileName, strData)
     End If
   End Sub
@@ -593,6 +594,8 @@ Public Class frmMain
       Lock(intFileNum)
       intError = Err.Number
       If intError Then
+        ' The failed try's handle is closed, so the next try can open the file again.
+        FileClose(intFileNum)
         intCounter = intCounter + 1
         ' The countdown reads 3, 2, 1 over the failed attempts, since the first failure sets
         ' intCounter to 1.
@@ -1385,7 +1388,7 @@ PopulateUploadFileDataBad:
   Private Sub itmTodaysLog_Click(sender As Object, e As EventArgs) Handles itmTodaysLog.Click
 
     If FileIO_FileExists(strLogFileName) Then
-      System.Diagnostics.Process.Start(strLogFileName)
+      StartWithSystem(strLogFileName)
     Else
       MsgBox("Today's log file not found", vbExclamation)
     End If
@@ -1398,7 +1401,7 @@ PopulateUploadFileDataBad:
 
     strLogFileName = strApplicationFolder & "\PelnomexITSLog.txt"
     If FileIO_FileExists(strLogFileName) Then
-      System.Diagnostics.Process.Start(strLogFileName)
+      StartWithSystem(strLogFileName)
     Else
       MsgBox("File not found (PelnomexITSLog.txt)!", vbExclamation)
     End If
@@ -1536,6 +1539,8 @@ PopulateUploadFileDataBad:
 
     'Get the list of files from the TEMP folder.
 
+    ' FILEIO_GetFileListing appends, so the deleted files' list is dropped first.
+    strFiles = Nothing
     FILEIO_GetFileListing(strTempFilesFolder, strFiles, intTotalFiles, "")
 
     For intLoop = 0 To intTotalFiles - 1

@@ -97,6 +97,8 @@ Public Class frmSetup
             txtOrganizationID.Text = strOrganizationID
             txtUserID.Text = strUserID
             encryptedBytes = strPassword
+            ' The one form serves every login, so the button hidden for another one comes back.
+            cmdTest.Show()
         End If
         ' An empty stored password skips decryption. If decryption fails, such as on another
         ' machine, the field is blanked so the user types it again.

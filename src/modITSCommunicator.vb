@@ -984,6 +984,13 @@ ErrorHandler:
 
             If (blnConvertNPI2EDICode) Then
                 HandleNPI2EDICode(strClaimFileName)
+                ' The converted copy takes the claim's place, so its text is what is sent and
+                ' archived, and no copy is left behind to be sent again.
+                Dim strModifiedClaimFileName As String = Replace(strClaimFileName, ".txt", "-modified.txt")
+                If strModifiedClaimFileName <> strClaimFileName And FileIO_FileExists(strModifiedClaimFileName) Then
+                    File.Copy(strModifiedClaimFileName, strClaimFileName, True)
+                    File.Delete(strModifiedClaimFileName)
+                End If
             End If
 
             intErrLine = 40

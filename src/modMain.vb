@@ -533,13 +533,13 @@ ErrorHandler:
         ' URLs and folders always go straight to the shell. The prefixes are matched
         ' case-insensitively and only at position 1.
         If InStr(strFileName, "http://", vbTextCompare) = 1 Then
-            Process.Start(strFileName)
+            StartWithSystem(strFileName)
             Exit Sub
         ElseIf InStr(strFileName, "https://", vbTextCompare) = 1 Then
-            Process.Start(strFileName)
+            StartWithSystem(strFileName)
             Exit Sub
         ElseIf FileIO_FolderExists(strFileName) Then
-            Process.Start(strFileName)
+            StartWithSystem(strFileName)
             Exit Sub
         End If
 
@@ -549,16 +549,28 @@ ErrorHandler:
             If HandleOpenInClaimParser(strFileName) Then
                 Exit Sub
             Else
-                Process.Start(strFileName)
+                StartWithSystem(strFileName)
             End If
         Else
-            Process.Start(strFileName)
+            StartWithSystem(strFileName)
         End If
 
         Exit Sub
 
 ErrorHandler:
         MsgBox("An error occured while trying to launch the file!" & vbCrLf & vbCrLf & Err.Description & " (" & Err.Number & ")", vbExclamation)
+    End Sub
+
+    ''' <summary>
+    ''' Hands a file, folder or web address to the program the system has for it. Off Windows that
+    ''' is xdg-open, which takes a path with the system's own separator.
+    ''' </summary>
+    Public Sub StartWithSystem(ByVal strTarget As String)
+        If Environment.OSVersion.Platform = PlatformID.Win32NT Then
+            Process.Start(strTarget)
+        Else
+            Process.Start("xdg-open", Chr(34) & Replace(strTarget, "\", IO.Path.DirectorySeparatorChar) & Chr(34))
+        End If
     End Sub
 
     ''' <summary>

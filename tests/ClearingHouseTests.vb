@@ -147,4 +147,18 @@ Public Class ClearingHouseTests
         Assert.Empty(Directory.GetFiles(strReceivedFilesFolder, "*.999"))
     End Sub
 
+    <Fact>
+    Public Sub ConvertedPayerIdIsWhatIsSentAndArchived()
+        Dim strClaim As String = DentalClaim(Claim837("005010X224A2", 7).Replace(vbCrLf, "").Replace("CLM*", "NM1*PR*2*ACME DENTAL*****PI*60054~CLM*"))
+        Dim strAccount As String = AddAccount("DentalXChange", "office", "secret")
+        File.WriteAllText(Path.Combine(strApplicationFolder, "NPI2EDI.txt"), "60054,DXC77777" & vbCrLf)
+        blnConvertNPI2EDICode = True
+
+        Assert.True(HandleSubmitClaim(strClaim, SubmitTo.DentalXChange))
+
+        Assert.Contains("~NM1*PR*2*ACME DENTAL*****PI*DXC77777~", File.ReadAllText(Directory.GetFiles(Path.Combine(strAccount, "Inbox")).Single()))
+        Assert.Contains("~NM1*PR*2*ACME DENTAL*****PI*DXC77777~", File.ReadAllText(FilesIn(strArchiveFilesFolder).Single()))
+        Assert.Empty(Directory.GetFiles(strUploadFilesFolder, "*.txt"))
+    End Sub
+
 End Class

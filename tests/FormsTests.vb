@@ -75,4 +75,97 @@ Public Class FormsTests
         Assert.True(blnConvertNPI2EDICode)
     End Sub
 
+    <Fact>
+    Public Sub BrowseLinksAndTodaysLogAreHandedToTheSystemsOpener()
+        Dim strFolder As String = NewProgramFolder()
+        Dim strOpened As String = Path.Combine(strFolder, "opened.txt")
+        Dim strOpener As String = Path.Combine(strFolder, "bin", "xdg-open")
+        Directory.CreateDirectory(Path.GetDirectoryName(strOpener))
+        File.WriteAllText(strOpener, "#!/bin/sh" & vbLf & "echo ""$@"" >> '" & strOpened & "'" & vbLf)
+        Process.Start("chmod", "+x """ & strOpener & """").WaitForExit()
+        ' As the program names it, with "\".
+        strLogFileName = strLogFilesFolder & "\LogFile.txt"
+        File.WriteAllText(strLogFileName, "log")
+        Dim strPath As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", Path.GetDirectoryName(strOpener) & ":" & strPath)
+        Dim strError As String = ""
+        ' Error messages are answered, so a failure ends the test.
+        Dim answer As Action(Of Form) = Sub(dialog)
+                                            strError &= String.Join(" ", ControlsOf(dialog).Select(Function(c) c.Text))
+                                            dialog.Close()
+                                        End Sub
+        Dim errors As Timer = AnswerDialogs(answer, answer, answer)
+        Try
+            For Each item As ToolStripMenuItem In {Forms.frmMain.itmBrowse, Forms.frmMain.itmPayerList, Forms.frmMain.itmTodaysLog}
+                Dim intOpened As Integer = If(File.Exists(strOpened), File.ReadAllLines(strOpened).Length, 0)
+                item.PerformClick()
+                Dim datGiveUp As Date = Now.AddSeconds(10)
+                Do Until (File.Exists(strOpened) AndAlso File.ReadAllLines(strOpened).Length > intOpened) OrElse Now > datGiveUp
+                    Threading.Thread.Sleep(100)
+                Loop
+            Next
+        Finally
+            errors.Stop()
+            Environment.SetEnvironmentVariable("PATH", strPath)
+        End Try
+
+        Assert.Equal("", strError)
+        Assert.Equal({strFolder, "https://www.emdeon.com/payerlists/", Path.Combine(strLogFilesFolder, "LogFile.txt")}, File.ReadAllLines(strOpened))
+    End Sub
+
+    <Fact>
+    Public Sub PerformArchiveIsOfferedOutsideUploadFilesAndMovesTheRootFiles()
+        NewProgramFolder()
+        File.WriteAllText(Path.Combine(strReportFilesFolder, "report.txt"), "EOB REPORT")
+
+        Forms.frmFileList.PopulateListBox(strUploadFilesFolder, TypeOfFile.AllFiles)
+        Assert.False(Forms.frmFileList.itmPerformArchive.Available)
+
+        Forms.frmFileList.PopulateListBox(strReportFilesFolder, TypeOfFile.AllFiles)
+        Assert.True(Forms.frmFileList.itmPerformArchive.Available)
+        AnswerDialogs(ClickButton("Yes"), ClickButton("OK"))
+        Forms.frmFileList.itmPerformArchive.PerformClick()
+
+        Assert.Equal({Path.Combine(strReportFilesFolder, "!Pre BRIDATOR Bridge V4", "report.txt")}, FilesIn(strReportFilesFolder))
+        Assert.Equal({"!Pre BRIDATOR Bridge V4"}, Forms.frmFileList.objTreeView.Nodes.Cast(Of TreeNode).Select(Function(node) node.Text))
+    End Sub
+
+    <Fact>
+    Public Sub SetupForChangeHealthcareKeepsItsTestButtonAfterDentalXChangesSetup()
+        NewProgramFolder()
+        strPassword = ""
+        strDXCPassword = ""
+        Dim blnTestShown As Boolean = False
+
+        AnswerDialogs(ClickButton("Cancel"))
+        Forms.frmMain.itmDXCSetup.PerformClick()
+        AnswerDialogs(Sub(setup)
+                          blnTestShown = CType(setup, frmSetup).cmdTest.Visible
+                          CType(setup, frmSetup).cmdCancel.PerformClick()
+                      End Sub)
+        Forms.frmMain.itmCHCSetup.PerformClick()
+
+        Assert.True(blnTestShown)
+    End Sub
+
+    <Fact>
+    Public Sub OrderingProviderIsAddedToAClaimFileWithLineBreaks()
+        Dim strClaim As String = Path.Combine(NewProgramFolder(), "claim.txt")
+        File.WriteAllText(strClaim, Claim837("005010X222A1", 7).Replace("*Y*A*Y*Y~" & vbCrLf, "*Y*A*Y*Y~" & vbCrLf & "REF*6R*1~" & vbCrLf))
+        Dim fix As New frmFixOrderingProvider
+        fix.txtClaimFile.Text = strClaim
+        fix.txtName.Text = "DOE,JOHN"
+        fix.txtNPI.Text = "1234567890"
+        fix.txtAddress.Text = "1 MAIN ST"
+        fix.txtCity.Text = "SPRINGFIELD"
+        fix.txtState.Text = "IL"
+        fix.txtZipCode.Text = "62701"
+        AnswerDialogs(ClickButton("OK"))
+
+        fix.ProcessFile()
+
+        Assert.Contains("~CLM*PATIENT1*125.50***12:B:1*Y*A*Y*Y~REF*6R*1~NM1*DK*1*DOE*JOHN****XX*1234567890~N3*1 MAIN ST~N4*SPRINGFIELD*IL*62701~SE*10*0001~GE*1*1~",
+                        File.ReadAllText(Path.Combine(strApplicationFolder, "claim-Modified.txt")))
+    End Sub
+
 End Class

@@ -76,4 +76,14 @@ Public Class StartTests
         Assert.Equal({"[Options]", "Flag=False", "Empty=", "Count=5", "[Other]", "Url=other", "[New]", "Key=value"}, File.ReadAllLines(strFile))
     End Sub
 
+    <Fact>
+    Public Sub OnlyWholeOldFlagValuesBecomeTrueOrFalse()
+        Dim strFile As String = Path.Combine(NewProgramFolder(), "old.ini")
+        File.WriteAllText(strFile, "[OPTIONS]" & vbCrLf & "SUBMIT_CLAIMS=-1" & vbCrLf & "MULTIUSER_MODE=0" & vbCrLf & "[SECURITY]" & vbCrLf & "ORGANIZATION_ID=0042" & vbCrLf & "USER_ID=-123" & vbCrLf & "LAST=0")
+
+        Forms.frmMain.UpdateINIFile(strFile)
+
+        Assert.Equal({"[OPTIONS]", "SUBMIT_CLAIMS=True", "MULTIUSER_MODE=False", "[SECURITY]", "ORGANIZATION_ID=0042", "USER_ID=-123", "LAST=False"}, File.ReadAllLines(strFile))
+    End Sub
+
 End Class

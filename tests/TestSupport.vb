@@ -84,9 +84,10 @@ Friend Module TestSupport
 
     ''' <summary>
     ''' Answers the modal dialogs that the code under test shows, in turn, from a timer on the
-    ''' thread that shows them. Each answer must close its dialog.
+    ''' thread that shows them. Each answer must close its dialog. The timer it returns stops after
+    ''' the last answer.
     ''' </summary>
-    Friend Sub AnswerDialogs(ParamArray answers() As Action(Of Form))
+    Friend Function AnswerDialogs(ParamArray answers() As Action(Of Form)) As Timer
         Dim waiting As New Queue(Of Action(Of Form))(answers)
         Dim answered As New List(Of Form)
         Dim timer As New Timer With {.Interval = 200}
@@ -99,7 +100,15 @@ Friend Module TestSupport
                 waiting.Dequeue()(dialog)
             End Sub
         timer.Start()
-    End Sub
+        Return timer
+    End Function
+
+    ''' <summary>
+    ''' An answer that clicks the dialog's button of that text, such as a MsgBox's OK or Yes.
+    ''' </summary>
+    Friend Function ClickButton(strText As String) As Action(Of Form)
+        Return Sub(dialog) ControlsOf(dialog).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = strText).PerformClick()
+    End Function
 
     Friend Function ControlsOf(objParent As Control) As IEnumerable(Of Control)
         Return objParent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(ControlsOf(c)))
