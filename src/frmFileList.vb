@@ -73,13 +73,11 @@ Public Class frmFileList
 
         If strRootFolder = strUploadFilesFolder Then
             'Upload files folder
-            itmToolsSeparator2.Visible = False
-            itmPerformArchive.Visible = False
         Else
             'Archive folders
-            itmToolsSeparator2.Visible = True
-            itmPerformArchive.Visible = True
         End If
+        itmToolsSeparator2.Visible = (strRootFolder <> strUploadFilesFolder)
+        itmPerformArchive.Visible = (strRootFolder <> strUploadFilesFolder)
 
 
         Cursor = Cursors.WaitCursor

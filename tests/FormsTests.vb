@@ -22,7 +22,7 @@ Public Class FormsTests
         Forms.frmFileList.PopulateListBox(strArchiveFilesFolder, TypeOfFile.AllFiles)
         AnswerDialogs(Sub(question)
                           ControlsOf(question).OfType(Of TextBox)().Single().Text = "patient1"
-                          ControlsOf(question).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "OK").PerformClick()
+                          ClickButton("OK")(question)
                       End Sub,
                       Sub(found)
                           results = CType(found, frmSearchResults).lstResults.Items.Cast(Of MyListControlClass)().ToArray()
