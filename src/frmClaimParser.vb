@@ -78,6 +78,8 @@ Public Class frmClaimParser
         Call SetupForm()
         'Clear the listview
         objListView.Items.Clear()
+        ' A new file's search starts from its top.
+        intStart = 0
 
         'Set Cursor for long task
         Me.Cursor = Cursors.WaitCursor
@@ -342,6 +344,7 @@ ErrorHandler:
         Dim intPointer As Integer = 0
         Dim strLine As String = ""
 
+        If objListView.SelectedItems.Count = 0 Then Exit Sub
         intPointer = objListView.SelectedItems(0).Index
         If intPointer >= 0 Then
             'Get line from the listview

@@ -95,10 +95,10 @@ Public Class frmFileList
             objTreeView.SelectedNode.Expand()
             objTreeView.SelectedNode.EnsureVisible()
             ' Keeps up to three nodes above the selection in view. For example, index 5 puts the
-            ' root node at index 2 on top, and indexes 0 to 3 clamp to 0.
+            ' node at index 2 among its own siblings on top, and indexes 0 to 3 clamp to 0.
             intNodeIdx = objTreeView.SelectedNode.Index
             intNodeIdx = Math.Max(0, intNodeIdx - 3)
-            objTreeView.TopNode = objTreeView.Nodes.Item(intNodeIdx)
+            objTreeView.TopNode = If(objTreeView.SelectedNode.Parent Is Nothing, objTreeView.Nodes, objTreeView.SelectedNode.Parent.Nodes).Item(intNodeIdx)
         End If
 
         Cursor = Cursors.Arrow
@@ -232,6 +232,8 @@ Public Class frmFileList
         Dim objNode As TreeNode = Nothing
 
         For Each objNode In objNodeList
+            ' A match found below an earlier node ends the search.
+            If objReturnNode IsNot Nothing Then Exit For
             If InStr(LCase(objNode.Tag), LCase(strSearch), CompareMethod.Text) > 0 Then
                 objReturnNode = objNode
                 Exit For

@@ -30,8 +30,8 @@ Public Class frmFixOrderingProvider
 
         If dlg.ShowDialog() <> DialogResult.Cancel Then
             txtClaimFile.Text = dlg.FileName
-            dlg.Dispose()
         End If
+        dlg.Dispose()
     End Sub
 
     Public Sub ShowProcess(strMessage As String)
@@ -60,8 +60,8 @@ Public Class frmFixOrderingProvider
             Return False
         End If
 
-        ' The comma becomes the last/first separator in the NM1 segment.
-        If InStr(txtName.Text, ",") = 0 Then
+        ' The one comma becomes the last/first separator in the NM1 segment.
+        If UBound(Split(txtName.Text, ",")) <> 1 Then
             MsgBox("Name format incorrect, must be LAST,FIRST!", vbExclamation, Nothing)
             txtName.Focus()
             Return False
@@ -161,8 +161,8 @@ Public Class frmFixOrderingProvider
                 'add new segment
                 strFileContents = strFileContents & "NM1*DK*1*" & Replace(Trim(txtName.Text), ",", "*")
                 ' "DOE,JOHN" becomes "NM1*DK*1*DOE*JOHN****XX*1234567890~". The three empty
-                ' elements keep XX and the NPI in their positions, which holds only if the name
-                ' has exactly one comma.
+                ' elements keep XX and the NPI in their positions, since CanProcess lets the name
+                ' have exactly one comma.
                 strFileContents = strFileContents & "****XX*" & Trim(txtNPI.Text) & "~"
                 strFileContents = strFileContents & "N3*" & Trim(txtAddress.Text) & "~"
                 strFileContents = strFileContents & "N4*" & Trim(txtCity.Text)
@@ -177,7 +177,7 @@ Public Class frmFixOrderingProvider
 
             'end of transaction, update segment count for this transaction
             If InStr(strEDILine, "SE*", vbTextCompare) = 1 Then
-                If MyVal(Strings.Right(strEDILine, 4)) > 0 Then
+                If MyVal(Mid(strEDILine, InStrRev(strEDILine, "*") + 1)) > 0 Then
                     vEDILine = Split(strEDILine, "*")
 
                     intEDILineCount = UBound(vEDILine) + 1
@@ -190,7 +190,7 @@ Public Class frmFixOrderingProvider
                     End If
 
                     'SE*105*0144, formula is #segments in transaction (105) plus the number of added segments, followed by the control number (0144)
-                    strEDILine = "SE*" & MyVal(vEDILine(1)) + intSegmentCount & "*" & Strings.Right(strEDILine, 4)
+                    strEDILine = "SE*" & MyVal(vEDILine(1)) + intSegmentCount & "*" & vEDILine(2)
 
                     'start counting again for the next transaction
                     intSegmentCount = 0
@@ -200,7 +200,8 @@ Public Class frmFixOrderingProvider
                 End If
             End If
 
-            If flgLineProcessed = False Then
+            ' The empty piece after the last "~" is not a segment.
+            If flgLineProcessed = False And strEDILine <> "" Then
                 'copy line to new output file
                 strFileContents = strFileContents & strEDILine & "~"
             End If
@@ -217,9 +218,7 @@ Public Class frmFixOrderingProvider
 
 ErrHandler:
         MsgBox("An error occured while processing the file!" & vbCrLf & vbCrLf & Err.Description & " (" & Err.Number & ")", vbExclamation, Nothing)
-        ' Resume Next continues with the statement after the one that failed, so processing goes
-        ' on past the error.
-        Resume Next
+        ' Processing stops at the error, so no output file is written and no success is shown.
     End Sub
 
     ''' <summary>

@@ -233,6 +233,7 @@ Public Class frmFolderSettings
                 txt7ZIPExe.Text = odnExchange.FileName
             End If
         End If
+        odnExchange.Dispose()
 
     End Sub
 

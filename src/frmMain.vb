@@ -423,7 +423,7 @@ Public Class frmMain
     HandleGhosting()
 
     ' This reloads all four checkboxes from the INI and enables them. Any Checked state set
-    ' earlier in Load is replaced by the stored values.
+    ' earlier in Load is replaced by the stored values, but ERA stays off where it was turned off.
     HandleClearingHouseChange()
 
     objUploadFilesTimer.Interval = 1000
@@ -726,7 +726,13 @@ Public Class frmMain
 
     ' Obtain the multi-user submission lock...
     If itmMultiUserMode.Checked Then
-      If Not OpenLockFile() Then Exit Sub
+      If Not OpenLockFile() Then
+        ' Nothing was done, so the window is handed back as it was before the run.
+        objUploadFilesTimer.Enabled = itmAutoRefreshFileList.Checked
+        isProcessing = False
+        HandleGhosting()
+        Exit Sub
+      End If
       ShowProcess("Obtained submission lock.")
     End If
 
@@ -866,7 +872,7 @@ Public Class frmMain
 StopProcessingNow:
 
     'All processing is stopped!
-    objUploadFilesTimer.Enabled = True
+    objUploadFilesTimer.Enabled = itmAutoRefreshFileList.Checked
     isProcessing = False
     HandleGhosting()
 
@@ -1062,7 +1068,9 @@ PopulateUploadFileDataBad:
     'Repopulate the data on the form.
     PopulateUploadFileData()
 
-    objUploadFilesTimer.Enabled = True
+    ' The timer runs again only when auto refresh is on; startup and the other direct calls
+    ' refresh the list once.
+    objUploadFilesTimer.Enabled = itmAutoRefreshFileList.Checked
 
   End Sub
 
@@ -1288,7 +1296,7 @@ PopulateUploadFileDataBad:
     If (intIndex < 0) Then intIndex = 0
 
     If (lstFileList.Items.Count > 0) Then lstFileList.SelectedIndex = intIndex
-    objUploadFilesTimer.Enabled = True
+    objUploadFilesTimer.Enabled = itmAutoRefreshFileList.Checked
   End Sub
 
   Private Sub objFileListMenuStrip_Opening(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles objFileListMenu.Opening
@@ -1637,7 +1645,7 @@ PopulateUploadFileDataBad:
   Private Sub itmExtractNOAReports_Click(sender As Object, e As EventArgs) Handles itmExtractNOAReports.Click
     itmExtractNOAReports.Checked = Not itmExtractNOAReports.Checked
     blnExtractNOAReports = itmExtractNOAReports.Checked
-    objMyINI.WriteInteger("OPTIONS", "ExtractNOAReports", itmExtractNOAReports.Checked)
+    objMyINI.WriteTrueBoolean("OPTIONS", "ExtractNOAReports", itmExtractNOAReports.Checked)
   End Sub
 
   Private Sub lstFileList_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstFileList.SelectedIndexChanged
@@ -1675,7 +1683,8 @@ PopulateUploadFileDataBad:
   Private Sub HandleClearingHouseChange()
     Dim reports = objMyINI.ReadTrueBoolean("OPTIONS", "REQUEST_REPORTS", True)
     Dim claims = objMyINI.ReadTrueBoolean("OPTIONS", "SUBMIT_CLAIMS", True)
-    Dim remittance = objMyINI.ReadTrueBoolean("OPTIONS", "REQUEST_REMITTANCE", False)
+    ' ERA downloads stay off where the INI disallows them or 7-Zip is missing, as Load set them.
+    Dim remittance = objMyINI.ReadTrueBoolean("OPTIONS", "REQUEST_REMITTANCE", False) And objMyINI.ReadTrueBoolean("OPTIONS", "ALLOW_ERA_DOWNLOAD", True) And System.IO.File.Exists(str7ZipLocation)
     Dim responses = objMyINI.ReadTrueBoolean("OPTIONS", "REQUEST_RESPONSES", False)
 
     chkRequestReports.Enabled = True

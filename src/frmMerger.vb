@@ -17,9 +17,9 @@ Public Class frmMerger
         Dim intStartIndex As Integer = 0
         Dim boolDoIt As Boolean = False
 
-        ' Segments end with "~", so each array entry is one segment. Line breaks left around a
-        ' segment are dropped by the Trim below.
-        strLines = Split(File.ReadAllText(strFileName), "~")
+        ' Segments end with "~", so each array entry is one segment. Line breaks between segments
+        ' are removed first, and spaces around a segment are dropped by the Trim below.
+        strLines = Split(Replace(Replace(File.ReadAllText(strFileName), vbCr, ""), vbLf, ""), "~")
         For i = 0 To UBound(strLines) + 1 - 1
             strLine = Trim(strLines(i))
             boolDoIt = False
@@ -192,6 +192,7 @@ Public Class frmMerger
         Exit Sub
 L0:
         Me.Cursor = Cursors.Arrow
+        If objGSSTOutput IsNot Nothing Then FileIO_CloseFile(objGSSTOutput)
         MsgBox("An error occured in NewHandleFileMerge()!" _
             & vbCrLf & vbCrLf _
             & Err.Description & " (" & CStr(Err.Number) & ")", MsgBoxStyle.Exclamation)
@@ -222,6 +223,7 @@ L0:
         Dim intSequenceNo As Integer = 0
         Dim intLocalSEIndex As Integer = 0
         Dim strFullContent As String = ""
+        Dim intSetCount As Integer = 0
 
         ' The argument is always replaced: output goes to a sibling folder, e.g. "C:\ERA" gives
         ' "C:\ERA - ERA BY PAYER".
@@ -245,6 +247,7 @@ L0:
                 strPayerCheck = lstPayers.Items.Item(intPayerIndex)
 
                 strFullContent = ""
+                intSetCount = 0
 
                 For lngFileIndex = 0 To lstFileList.Items.Count - 1
 
@@ -253,7 +256,7 @@ L0:
                     If lstFileList.GetItemChecked(lngFileIndex) Then
                         strContents = File.ReadAllText(lstFileList.Tag & "\" & lstFileList.Items.Item(lngFileIndex))
 
-                        strLines = Split(strContents, "~")
+                        strLines = Split(Replace(Replace(strContents, vbCr, ""), vbLf, ""), "~")
                         intLineCount = UBound(strLines) + 1
                         intSequenceNo = 0
                         intLocalSEIndex = 0
@@ -261,9 +264,9 @@ L0:
                         For intLoopIndex = 0 To intLineCount - 1
                             strOneLine = strLines(intLoopIndex) ' it does not contain the ~
                             If InStr(strOneLine, "ST*835*", vbTextCompare) = 1 Then
-                                intSequenceNo = intSequenceNo + 1
-                                ' The ST control number is rewritten zero-padded to 4 places from
-                                ' a count kept per file.
+                                ' The ST control number is rewritten zero-padded to 4 places: the
+                                ' payer's sets kept so far, plus one, so the kept sets run 1, 2, ...
+                                intSequenceNo = intSetCount + 1
                                 strOneLine = "ST*835*" & MyZeroPad(intSequenceNo, 4) & "~"
                                 ' Counts the segments of the set so far, with ST as the first.
                                 intLocalSEIndex = 1
@@ -275,7 +278,7 @@ L0:
 
                                 ' This consumes the set's segments up to and including SE. The
                                 ' outer Next then resumes at the segment after SE.
-                                Do While intLoopIndex < intLineCount And Not boolInsideBlock
+                                Do While intLoopIndex < intLineCount - 1 And Not boolInsideBlock
                                     intLoopIndex = intLoopIndex + 1
                                     strOneLine = strLines(intLoopIndex)
 
@@ -300,9 +303,10 @@ L0:
 
                                     intLocalSEIndex = intLocalSEIndex + 1
                                 Loop
-                                ' A set is kept only when bridator payer text equals the list
-                                ' entry exactly.
-                                If strPayerCheck = strPayer Then
+                                ' A set is kept only when its payer text, upper-cased as the list
+                                ' entries are, equals the list entry.
+                                If strPayerCheck = UCase(strPayer) Then
+                                    intSetCount = intSetCount + 1
                                     If strFullContent <> "" Then strFullContent = strFullContent & vbCrLf
                                     strFullContent = strFullContent & strOneBlock
                                 End If
@@ -327,7 +331,7 @@ L0:
                     strStart = strStart & "GS*HP*123456789*987654321*" & ClaimDate & "*" & ClaimTime & "*1*X*005010X221A1~"
 
                     strEnd = ""
-                    strEnd = strEnd & "GE*1*1~"
+                    strEnd = strEnd & "GE*" & CStr(intSetCount) & "*1~"
                     strEnd = strEnd & "IEA*1*" & ControlNumber & "~"
 
                     strContents = ""

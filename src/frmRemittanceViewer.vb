@@ -72,10 +72,11 @@ Public Class frmRemittanceViewer
                 strLine = arrLines(intI + 1)
                 strName = "*" & SegmentField(strLine, 3) & ", " & SegmentField(strLine, 4)
 
-                ' The ID column holds the segment index; the three amount columns start at 0.00.
+                ' The ID column holds the segment index. TOTAL and PAID are the claim's charge and
+                ' payment (CLP03 and CLP04); LEFT starts at 0.00.
                 AddOneListViewItem(lstPatients, New String() {intI, strID, strName, _
-                                                          FormatNumber(0, 2), _
-                                                          FormatNumber(0, 2), _
+                                                          FormatNumber(MyVal(SegmentField(arrLines(intI), 3)), 2), _
+                                                          FormatNumber(MyVal(SegmentField(arrLines(intI), 4)), 2), _
                                                           FormatNumber(0, 2)})
 
             End If
@@ -256,9 +257,8 @@ Found:
         intFound = 0
         For intJ = 0 To intMaxLine - 1
             strLine = arrLines(intJ)
-            ' Takes the first segment containing the claim ID anywhere in bridator text, not only
-            ' CLP segments.
-            If InStr(strLine, strPTName, CompareMethod.Text) > 0 Then
+            ' Takes the first CLP segment whose claim ID is the selected one.
+            If InStr(strLine, "CLP*" & strPTName & "*", CompareMethod.Text) = 1 Then
                 intFound = intJ
                 Exit For
             End If
@@ -315,9 +315,12 @@ Found:
                                         FormatNumber(sngAmount, 2), "", FormatNumber(MyVal(sngAmount - sngCharged), 2)})
                         End If
                     Next
-                    intK = intL
+                    ' The outer Next steps onto the SVC segment that ended the scan.
+                    intK = intL - 1
                 End If
             Next
+            ' The scan above reached the end of the file.
+            GoTo Finished
         Next
 Finished:
         ' Summary row: the PAID column holds the sum of all SVC paid amounts for the claim.

@@ -264,11 +264,12 @@ ErrHandler:
             ' OpenForOuput truncates the file before the pattern is written, so lngMax has to be
             ' read first.
             blnResult = FileIO_OpenFileForWrite(objFileHandle, strFileName, FileIO_Operations.OpenForOuput)
+            ' A file that cannot be opened is neither overwritten nor deleted; its error was shown.
+            If Not blnResult Then Return False
             strData = "10101010101010101010101010101010101010101010101010101010101010101010101010101010"
-            ' Rounds lngMax / 80 to the nearest whole number, with halves going to the even one.
-            ' For example, 1000 bytes gives 12.5, so 12 lines are written. Each line is 80
-            ' characters plus a line break, and a file under 40 bytes gets no lines at all.
-            For lngCount = 1 To CLng((lngMax / 80))
+            ' Rounds lngMax / 80 up, so at least as many bytes are written as the file held. For
+            ' example, 1000 bytes gives 13 lines, each 80 characters plus a line break.
+            For lngCount = 1 To (lngMax + 79) \ 80
                 ' ** Write a large amount of junk data to the file to overwrite it
                 blnResult = FileIO_WriteFile(objFileHandle, strData)
             Next lngCount

@@ -350,7 +350,7 @@ ErrorHandler:
 
         ' A fresh timestamped folder for each call keeps files from earlier extractions out of the
         ' listing below.
-        strDestinationFolder = strTempFilesFolder & "\Remittance-" & Now.ToString("yyyyMMdd-hhmmss")
+        strDestinationFolder = strTempFilesFolder & "\Remittance-" & Now.ToString("yyyyMMdd-HHmmss")
         If Directory.Exists(strDestinationFolder) = False Then
             Directory.CreateDirectory(strDestinationFolder)
         End If
@@ -717,7 +717,6 @@ ErrorHandler:
         If strContent <> "" Then
             File.WriteAllText(UnusedFileName(TodaysTargetFolder(strReportFilesFolder), "NOA Reports", "NOAReport.txt"), strContent)
             intNOAReportCount += 1
-            Stop
         End If
 
     End Sub
@@ -859,7 +858,8 @@ ErrorHandler:
         Do While FileIO_ReadFile(objFileRef, objCSVAddVal) = True
 
             ' Splits on the first comma only, so the right-hand value may itself contain commas. A
-            ' line with no comma ends the routine, and no modified file is written.
+            ' line with no comma closes the list and ends the routine, and no modified file is
+            ' written.
             intCommaLoc = InStr(objCSVAddVal, ",")
             If intCommaLoc > 0 Then
                 strMyBAddVal = Trim(Left(objCSVAddVal, intCommaLoc - 1))
@@ -876,6 +876,7 @@ ErrorHandler:
                 intRowNum += 1
             Else
                 ShowProcess("Invalid NPI2EDI Entry : " & objCSVAddVal)
+                FileIO_CloseFile(objFileRef)
                 Exit Sub
             End If
 
@@ -902,7 +903,8 @@ ErrorHandler:
                     strEachSegment = Replace(strEachSegment, arrBAddVal(intLoop), arrWAddVal(intLoop))
                 Next
             End If
-            strClaimFileBuffer &= strEachSegment & "~"
+            ' The piece after the last "~" gets none, so the copy ends as the claim file does.
+            strClaimFileBuffer &= strEachSegment & If(intSegmentLoop < UBound(arrAllSegments), "~", "")
         Next
 
         IO.File.WriteAllText(strModifiedClaimFileName, strClaimFileBuffer)
@@ -924,7 +926,8 @@ ErrorHandler:
 
         intErrLine = 20
         ShowProcess("Performing pre-submit clean up...")
-        PerformCleanup()
+        ' A stale log or receipt left behind would be taken for this run's.
+        If PerformCleanup() = False Then Return blnSuccess
 
         ' Pre-validation writes problem_837_detail.csv next to the claim file. If that file is
         ' locked, the claim is rejected before any id is changed.

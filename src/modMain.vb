@@ -195,15 +195,15 @@ Module modMain
 
             intFileLinesMax = UBound(strFileLines) + 1
             ' Only segments 0 to 10 are searched, because the payer segment is expected near the
-            ' top of the file.
-            For intIndex = 0 To 10
+            ' top of the file; a shorter file is searched to its end.
+            For intIndex = 0 To Math.Min(10, intFileLinesMax - 1)
                 strLine = strFileLines(intIndex)
 
                 i = InStr(strLine, "N1*PR*", vbTextCompare)
 
                 If i > 0 Then
-                    ' Offsets assume the tag starts the segment. "N1*PR*" is 6 characters, so the
-                    ' name starts at 7, and "NM1*PR*2*" is 9, so it starts at 10.
+                    ' Offsets count from the tag, wherever it stands in the segment. "N1*PR*" is 6
+                    ' characters, so the name starts 7 into it, and "NM1*PR*2*" is 9, so 10.
                     intStart = 7
                 Else
                     i = InStr(strLine, "NM1*PR*2*", vbTextCompare)
@@ -213,7 +213,7 @@ Module modMain
                 End If
 
                 If i > 0 Then
-                    strCustomerName = Mid(strLine, intStart, Len(strLine))
+                    strCustomerName = Mid(strLine, i + intStart - 1, Len(strLine))
 
                     ' The name runs up to the next "*" element separator. For example, "N1*PR*ACME
                     ' HEALTH PLAN*XV*123" gives "Acme Health Plan".

@@ -76,6 +76,52 @@ Public Class FormsTests
     End Sub
 
     <Fact>
+    Public Sub EraRequestStaysOffWhereTheSettingsOrAMissing7ZipTurnedItOff()
+        NewProgramFolder()
+        objMyINI.WriteBoolean("OPTIONS", "REQUEST_REMITTANCE", True)
+        str7ZipLocation = "/usr/bin/7z"
+        ' Load and a change of clearing house both read the four requests again through this.
+        Dim reload As Action = Sub() GetType(frmMain).GetMethod("HandleClearingHouseChange", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Forms.frmMain, Nothing)
+
+        reload()
+        Assert.True(Forms.frmMain.chkRequest835s.Checked)
+
+        objMyINI.WriteTrueBoolean("OPTIONS", "ALLOW_ERA_DOWNLOAD", False)
+        reload()
+        Assert.False(Forms.frmMain.chkRequest835s.Checked)
+
+        objMyINI.WriteTrueBoolean("OPTIONS", "ALLOW_ERA_DOWNLOAD", True)
+        str7ZipLocation = ""
+        reload()
+        Assert.False(Forms.frmMain.chkRequest835s.Checked)
+    End Sub
+
+    <Fact>
+    Public Sub CancellingTheWaitForTheSubmissionLockHandsTheWindowBack()
+        NewProgramFolder()
+        Dim strLock As String = Path.Combine(strApplicationFolder, "LockFile.txt")
+        File.WriteAllText(strLock, "")
+        ' Another copy of the program holds the lock.
+        Dim holder As Process = Process.Start(New ProcessStartInfo("python3", "-c ""import fcntl, sys, time; f = open(sys.argv[1], 'r+b'); fcntl.lockf(f, fcntl.LOCK_EX); print('held', flush=True); time.sleep(120)"" """ & strLock & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Try
+            Assert.Equal("held", holder.StandardOutput.ReadLine())
+            Forms.frmMain.itmMultiUserMode.Checked = True
+            Forms.frmMain.chkRequestReports.Checked = True
+            AnswerDialogs(ClickButton("Yes"), ClickButton("Cancel"))
+
+            GetType(frmMain).GetMethod("cmdProcess_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Forms.frmMain, {Nothing, EventArgs.Empty})
+
+            Assert.True(Forms.frmMain.cmdProcess.Enabled)
+            Assert.True(Forms.frmMain.mnuFile.Enabled)
+            Assert.True(Forms.frmMain.chkSubmitClaims.Enabled)
+            Assert.False(Forms.frmMain.objUploadFilesTimer.Enabled)
+        Finally
+            Forms.frmMain.itmMultiUserMode.Checked = False
+            holder.Kill()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub BrowseLinksAndTodaysLogAreHandedToTheSystemsOpener()
         Dim strFolder As String = NewProgramFolder()
         Dim strOpened As String = Path.Combine(strFolder, "opened.txt")
@@ -149,9 +195,100 @@ Public Class FormsTests
     End Sub
 
     <Fact>
+    Public Sub ClaimParserFindNextSearchesANewlyOpenedFileFromItsTop()
+        Dim strFolder As String = NewProgramFolder()
+        Dim parser As New frmClaimParser
+        parser.Show()
+        File.WriteAllText(Path.Combine(strFolder, "long.txt"), Claim837("005010X224A2"))
+        File.WriteAllText(Path.Combine(strFolder, "short.txt"), "ISA*00*~IEA*1*000000001~")
+        parser.ParseDataFile(Path.Combine(strFolder, "long.txt"))
+        AnswerDialogs(Sub(find)
+                          ControlsOf(find).OfType(Of TextBox)().Single().Text = "IEA"
+                          ClickButton("OK")(find)
+                      End Sub)
+        parser.itmFind.PerformClick()
+
+        parser.ParseDataFile(Path.Combine(strFolder, "short.txt"))
+        parser.itmFindNext.PerformClick()
+
+        Assert.Equal("IEA*1*000000001", parser.objListView.SelectedItems.Cast(Of ListViewItem)().Single().SubItems(2).Text)
+        parser.Close()
+    End Sub
+
+    <Fact>
+    Public Sub PayerMergeWritesEachPayersSetsOfAllFilesIntoOneInterchange()
+        Dim strFolder As String = Path.Combine(NewProgramFolder(), "ERA")
+        Dim era = Function(strSets As String) "ISA*00*~" & vbCrLf & "GS*HP*1*2*20261215*1200*1*X*005010X221A1~" & vbCrLf & strSets & "GE*1*1~" & vbCrLf & "IEA*1*000000001~" & vbCrLf
+        Dim eraSet = Function(strPayer As String) "ST*835*0001~" & vbCrLf & "BPR*I*100*C~" & vbCrLf & "N1*PR*" & strPayer & "~" & vbCrLf & "CLP*A1*1*100*100~" & vbCrLf & "SE*5*0001~" & vbCrLf
+        Directory.CreateDirectory(strFolder)
+        File.WriteAllText(Path.Combine(strFolder, "a.txt"), era(eraSet("Acme Health Plan") & eraSet("Other Plan")))
+        File.WriteAllText(Path.Combine(strFolder, "b.txt"), era(eraSet("Acme Health Plan")))
+        Dim merger As New frmMerger
+        merger.txtPath.Text = strFolder
+        merger.SelectFolder(strFolder)
+        AnswerDialogs(ClickButton("OK"))
+
+        merger.HandlePayerMerge("")
+
+        Dim strMerged As String = File.ReadAllText(Path.Combine(strFolder & " - ERA BY PAYER", "ACME HEALTH PLAN.txt"))
+        Assert.Contains("~GS*HP*123456789*987654321*", strMerged)
+        Assert.Contains("~ST*835*0001~BPR*I*100*C~N1*PR*Acme Health Plan~CLP*A1*1*100*100~SE*5*0001~ST*835*0002~", strMerged)
+        Assert.EndsWith("~SE*5*0002~GE*2*1~IEA*1*000000001~", strMerged)
+    End Sub
+
+    <Fact>
+    Public Sub RemittanceViewerShowsEachClaimsServicesAndPaidTotal()
+        Dim strFile As String = Path.Combine(NewProgramFolder(), "era.txt")
+        File.WriteAllText(strFile, "ISA*00*          *00*          *ZZ*1*ZZ*2*261215*1200*^*00501*000000001*0*P*:~GS*HP*1*2*20261215*1200*1*X*005010X221A1~ST*835*0001~BPR*I*230*C~" &
+                          "CLP*1*1*200*150**12*C1~NM1*QC*1*DOE*JOHN~SVC*HC:D0120*100*100~CAS*CO*45*0~SVC*HC:D1110*100*50~CAS*CO*45*50~" &
+                          "CLP*2*1*80*80**12*C2~NM1*QC*1*ROE*JANE~SVC*HC:D0150*80*80~SE*14*0001~GE*1*1~IEA*1*000000001~")
+        Dim viewer As New frmRemittanceViewer
+        viewer.Show()
+        Dim strError As String = ""
+        Dim errors As Timer = AnswerDialogs(Sub(dialog)
+                                                strError = String.Join(" ", ControlsOf(dialog).Select(Function(c) c.Text))
+                                                dialog.Close()
+                                            End Sub)
+        Dim payments = Function(intClaim As Integer)
+                           viewer.lstPatients.Items(intClaim).Selected = True
+                           Return viewer.lstPayments.Items.Cast(Of ListViewItem)().Select(Function(row) String.Join("|", row.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Skip(1).Select(Function(item) item.Text))).ToArray()
+                       End Function
+        Try
+            GetType(frmRemittanceViewer).GetField("strCurFileName", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(viewer, strFile)
+            viewer.NewPopulatePatientList()
+
+            Assert.Equal({"1|*DOE, JOHN|200.00|150.00|0.00", "2|*ROE, JANE|80.00|80.00|0.00"}, viewer.lstPatients.Items.Cast(Of ListViewItem)().Select(Function(row) String.Join("|", row.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Skip(1).Select(Function(item) item.Text))))
+            Assert.Equal({"D0120|100.00|100.00", "45|0.00||-100.00", "D1110|100.00|50.00", "45|50.00||-50.00", "||150.00"}, payments(0))
+            Assert.Equal(Drawing.Color.LightGreen, viewer.lstPayments.Items(4).BackColor)
+            Assert.Equal({"D0150|80.00|80.00", "||80.00"}, payments(1))
+            Assert.Equal("", strError)
+        Finally
+            errors.Stop()
+            viewer.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FileListScrollsTheCurrentMonthFolderIntoViewAmongItsSiblings()
+        NewProgramFolder()
+        Dim strParent As String = Path.Combine(strArchiveFilesFolder, "Older")
+        Dim strMonth As String = Path.Combine(strParent, Now.ToString("yyyy-MM"))
+        For intYear As Integer = 2010 To 2019
+            Directory.CreateDirectory(Path.Combine(strParent, intYear & "-01"))
+        Next
+        Directory.CreateDirectory(strMonth)
+
+        Forms.frmFileList.PopulateListBox(strArchiveFilesFolder, TypeOfFile.AllFiles)
+
+        Dim selected As TreeNode = Forms.frmFileList.objTreeView.SelectedNode
+        Assert.Equal(Now.ToString("yyyy-MM"), selected.Text)
+        Assert.Same(selected.Parent.Nodes(Math.Max(0, selected.Index - 3)), Forms.frmFileList.objTreeView.TopNode)
+    End Sub
+
+    <Fact>
     Public Sub OrderingProviderIsAddedToAClaimFileWithLineBreaks()
         Dim strClaim As String = Path.Combine(NewProgramFolder(), "claim.txt")
-        File.WriteAllText(strClaim, Claim837("005010X222A1", 7).Replace("*Y*A*Y*Y~" & vbCrLf, "*Y*A*Y*Y~" & vbCrLf & "REF*6R*1~" & vbCrLf))
+        File.WriteAllText(strClaim, Claim837("005010X222A1", 7).Replace("*Y*A*Y*Y~" & vbCrLf, "*Y*A*Y*Y~" & vbCrLf & "REF*6R*1~" & vbCrLf).Replace("*0001~", "*10001~"))
         Dim fix As New frmFixOrderingProvider
         fix.txtClaimFile.Text = strClaim
         fix.txtName.Text = "DOE,JOHN"
@@ -164,8 +301,23 @@ Public Class FormsTests
 
         fix.ProcessFile()
 
-        Assert.Contains("~CLM*PATIENT1*125.50***12:B:1*Y*A*Y*Y~REF*6R*1~NM1*DK*1*DOE*JOHN****XX*1234567890~N3*1 MAIN ST~N4*SPRINGFIELD*IL*62701~SE*10*0001~GE*1*1~",
-                        File.ReadAllText(Path.Combine(strApplicationFolder, "claim-Modified.txt")))
+        Dim strModified As String = File.ReadAllText(Path.Combine(strApplicationFolder, "claim-Modified.txt"))
+        Assert.Contains("~CLM*PATIENT1*125.50***12:B:1*Y*A*Y*Y~REF*6R*1~NM1*DK*1*DOE*JOHN****XX*1234567890~N3*1 MAIN ST~N4*SPRINGFIELD*IL*62701~SE*10*10001~GE*1*1~", strModified)
+        Assert.EndsWith("~GE*1*1~IEA*1*000000001~", strModified)
+
+        ' A claim file that can't be read stops the run at its error.
+        Dim intShown As Integer = 0
+        Dim answer As Action(Of Form) = Sub(dialog)
+                                            intShown += 1
+                                            dialog.Close()
+                                        End Sub
+        Dim messages As Timer = AnswerDialogs(answer, answer)
+        fix.txtClaimFile.Text = Path.Combine(strApplicationFolder, "missing.txt")
+        fix.ProcessFile()
+        messages.Stop()
+
+        Assert.False(File.Exists(Path.Combine(strApplicationFolder, "missing-Modified.txt")))
+        Assert.Equal(1, intShown)
     End Sub
 
 End Class

@@ -51,6 +51,13 @@ Public Class StartTests
             Forms.frmFileList.PopulateListBox(strUploadFilesFolder, listed.Item1)
             Assert.Equal({listed.Item2}, Forms.frmFileList.objTreeView.Nodes.Cast(Of TreeNode).Select(Function(node) node.Text))
         Next
+
+        ' Deleting a file from the list leaves the refresh timer off while auto refresh is off.
+        Forms.frmMain.lstFileList.SelectedItem = "unknown.txt"
+        AnswerDialogs(ClickButton("Yes"))
+        Forms.frmMain.itmDelete.PerformClick()
+        Assert.False(File.Exists(Path.Combine(strUploadFilesFolder, "unknown.txt")))
+        Assert.False(Forms.frmMain.objUploadFilesTimer.Enabled)
     End Sub
 
     <Fact>
