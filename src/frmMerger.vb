@@ -258,7 +258,6 @@ L0:
 
                         strLines = Split(Replace(Replace(strContents, vbCr, ""), vbLf, ""), "~")
                         intLineCount = UBound(strLines) + 1
-                        intSequenceNo = 0
                         intLocalSEIndex = 0
 
                         For intLoopIndex = 0 To intLineCount - 1

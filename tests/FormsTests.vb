@@ -249,15 +249,17 @@ Public Class FormsTests
                                                 strError = String.Join(" ", ControlsOf(dialog).Select(Function(c) c.Text))
                                                 dialog.Close()
                                             End Sub)
+        ' Each row's columns after the hidden ID, joined by "|".
+        Dim rows = Function(objList As ListView) objList.Items.Cast(Of ListViewItem)().Select(Function(row) String.Join("|", row.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Skip(1).Select(Function(item) item.Text))).ToArray()
         Dim payments = Function(intClaim As Integer)
                            viewer.lstPatients.Items(intClaim).Selected = True
-                           Return viewer.lstPayments.Items.Cast(Of ListViewItem)().Select(Function(row) String.Join("|", row.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Skip(1).Select(Function(item) item.Text))).ToArray()
+                           Return rows(viewer.lstPayments)
                        End Function
         Try
             GetType(frmRemittanceViewer).GetField("strCurFileName", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(viewer, strFile)
             viewer.NewPopulatePatientList()
 
-            Assert.Equal({"1|*DOE, JOHN|200.00|150.00|0.00", "2|*ROE, JANE|80.00|80.00|0.00"}, viewer.lstPatients.Items.Cast(Of ListViewItem)().Select(Function(row) String.Join("|", row.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Skip(1).Select(Function(item) item.Text))))
+            Assert.Equal({"1|*DOE, JOHN|200.00|150.00|0.00", "2|*ROE, JANE|80.00|80.00|0.00"}, rows(viewer.lstPatients))
             Assert.Equal({"D0120|100.00|100.00", "45|0.00||-100.00", "D1110|100.00|50.00", "45|50.00||-50.00", "||150.00"}, payments(0))
             Assert.Equal(Drawing.Color.LightGreen, viewer.lstPayments.Items(4).BackColor)
             Assert.Equal({"D0150|80.00|80.00", "||80.00"}, payments(1))
