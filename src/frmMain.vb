@@ -62,7 +62,7 @@ Public Class frmMain
   End Function
 
   Public Function frmMain_ValidateDXCPortalSystemCredentials() As Boolean
-    frmMain_ReadDXCSystemCredentials()
+    frmMain_ReadDXCPortalSystemCredentials()
     If (strDXCPortalServerUrl = "" Or strDXCPortalOrganizationID = "" Or strDXCPortalUserID = "" Or strDXCPortalPassword = "") Then
       Me.Show()
       MsgBox("You must first enter ITS Credentials for DentalExchange Portal before using the program!", vbExclamation)
