@@ -19,7 +19,7 @@ Public Class frmFileList
         Dim blnIncludeFile As Boolean = False
 
         ' objNode is reused as a cursor. Each folder's child is added under it, filled by
-        ' recursion, then objNode steps back to bridator Parent. At the top level Parent is
+        ' recursion, then objNode steps back to its Parent. At the top level Parent is
         ' Nothing, so the next folder lands at the root again.
         For Each objFolder As DirectoryInfo In objFolders
             strDir = objFolder.Name

@@ -218,22 +218,22 @@ Public Class frmFolderSettings
 
     Private Sub cmd7ZIPEXE_Click(sender As Object, e As EventArgs) Handles cmd7ZIPEXE.Click
 
-        Dim odnExchange As OpenFileDialog = Nothing
-        odnExchange = New OpenFileDialog
+        Dim objFileDiag As OpenFileDialog = Nothing
+        objFileDiag = New OpenFileDialog
         ' The picker always starts at c:\, not at the current 7-Zip path.
-        odnExchange.InitialDirectory = "c:\"
+        objFileDiag.InitialDirectory = "c:\"
         ' The pattern accepts any .exe file. The only check afterwards is that the file exists.
-        odnExchange.Filter = "7z.exe|*.exe"
+        objFileDiag.Filter = "7z.exe|*.exe"
 
         ' Any result other than Cancel is treated as a selection.
-        If odnExchange.ShowDialog <> DialogResult.Cancel Then
-            If Not FileIO_FileExists(odnExchange.FileName) Then
+        If objFileDiag.ShowDialog <> DialogResult.Cancel Then
+            If Not FileIO_FileExists(objFileDiag.FileName) Then
                 MsgBox("Invalid selection!", MsgBoxStyle.Exclamation)
             Else
-                txt7ZIPExe.Text = odnExchange.FileName
+                txt7ZIPExe.Text = objFileDiag.FileName
             End If
         End If
-        odnExchange.Dispose()
+        objFileDiag.Dispose()
 
     End Sub
 

@@ -1672,11 +1672,11 @@ PopulateUploadFileDataBad:
   End Sub
 
 
-  Private Sub CombolDental_SelectedIndexChanged(sender As Object, e As EventArgs) Handles comboDental.SelectedIndexChanged
+  Private Sub comboDental_SelectedIndexChanged(sender As Object, e As EventArgs) Handles comboDental.SelectedIndexChanged
     HandleDentalClearingHouseCheckedChanged()
   End Sub
 
-  Private Sub CombolMedical_SelectedIndexChanged(sender As Object, e As EventArgs) Handles comboMedical.SelectedIndexChanged
+  Private Sub comboMedical_SelectedIndexChanged(sender As Object, e As EventArgs) Handles comboMedical.SelectedIndexChanged
     HandleMedicalClearingHouseCheckedChanged()
   End Sub
 

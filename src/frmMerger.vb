@@ -65,7 +65,7 @@ Public Class frmMerger
     End Sub
 
 
-    Function CanWrightDataBlock(ByVal strDataBlock As String) As Boolean
+    Function CanWriteDataBlock(ByVal strDataBlock As String) As Boolean
         ' returns TRUE if the strDataBlock contains a payer checked in lstPayers
 
         Dim i As Integer = 0
@@ -73,7 +73,7 @@ Public Class frmMerger
 
         ' No checked payer means no filter, and every block is writable.
         If lstPayers.CheckedItems.Count = 0 Then
-            CanWrightDataBlock = True
+            CanWriteDataBlock = True
             Exit Function
         End If
 
@@ -89,7 +89,7 @@ Public Class frmMerger
             End If
         Next
 
-        CanWrightDataBlock = boolCanWrite
+        CanWriteDataBlock = boolCanWrite
     End Function
     ''' <summary>
     ''' Rebuilds both lists from scratch. Only files of payment claim type are listed, they are all
@@ -146,7 +146,7 @@ Public Class frmMerger
     End Function
 
     Public Sub NewHandleFileMerge(ByVal strTargetName As String)
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Dim intFileIndex As Integer = 0
         Dim objGSSTOutput As Object = Nothing
         Dim strSourceName As String = ""
@@ -190,7 +190,7 @@ Public Class frmMerger
         MsgBox("Done!", MsgBoxStyle.Information)
 
         Exit Sub
-L0:
+ErrorHandler:
         Me.Cursor = Cursors.Arrow
         If objGSSTOutput IsNot Nothing Then FileIO_CloseFile(objGSSTOutput)
         MsgBox("An error occured in NewHandleFileMerge()!" _
@@ -200,7 +200,7 @@ L0:
     End Sub
 
     Public Sub HandlePayerMerge(ByVal strTargetFolder As String)
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
 
         Dim intPayerIndex As Integer = 0
         Dim strPayer As String = ""
@@ -356,7 +356,7 @@ L0:
         MsgBox("Payer merge process complete.", MsgBoxStyle.Information)
 
         Exit Sub
-L0:
+ErrorHandler:
         MsgBox("An error occured while merging the payers" & vbCrLf _
             & Err.Description & " (" & CStr(Err.Number) & ")", MsgBoxStyle.Exclamation)
     End Sub
@@ -480,7 +480,7 @@ L0:
     End Sub
 
     Private Sub itmSelectall_Click(sender As System.Object, e As System.EventArgs) Handles itmSelectall.Click
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Dim i As Integer = 0
         Dim objList As CheckedListBox = Nothing
         ' The shared menu acts on the focused list, which the MouseDown handlers set. If another
@@ -494,7 +494,8 @@ L0:
             objList.SetItemChecked(i, True)
         Next
         Exit Sub
-L0:     MsgBox("An error occured while processing command!" _
+ErrorHandler:
+        MsgBox("An error occured while processing command!" _
             & vbCrLf & vbCrLf _
             & Err.Description & " (" & CStr(Err.Number) & ")", MsgBoxStyle.Exclamation)
     End Sub
@@ -511,7 +512,7 @@ L0:     MsgBox("An error occured while processing command!" _
     End Sub
 
     Private Sub itmUnselectall_Click(sender As System.Object, e As System.EventArgs) Handles itmUnselectall.Click
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Dim i As Integer = 0
         Dim objList As CheckedListBox = Nothing
         objList = Me.ActiveControl
@@ -523,7 +524,8 @@ L0:     MsgBox("An error occured while processing command!" _
         End If
         lstPayers.Items.Clear()
         Exit Sub
-L0:     MsgBox("An error occured while processing command!" _
+ErrorHandler:
+        MsgBox("An error occured while processing command!" _
             & vbCrLf & vbCrLf _
             & Err.Description & " (" & CStr(Err.Number) & ")", MsgBoxStyle.Exclamation)
     End Sub

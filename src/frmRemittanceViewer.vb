@@ -222,7 +222,7 @@ Found:
         Dim intI As Integer = 0
         Dim intFound As Integer = 0
         Dim sngTotal As Single = 0
-        Dim strPTName As String = ""
+        Dim strClaimID As String = ""
 
         ' This event also fires when the old row is deselected, with nothing selected yet.
         If lstPatients.SelectedItems.Count = 0 Then Exit Sub
@@ -230,7 +230,7 @@ Found:
         intI = lstPatients.SelectedItems(0).Index
 
         intFound = MyVal(lstPatients.Items(intI).SubItems(1).Text)
-        strPTName = lstPatients.Items(intI).SubItems(1).Text
+        strClaimID = lstPatients.Items(intI).SubItems(1).Text
         sngTotal = MyVal(lstPatients.Items(intI).SubItems(4).Text)
 
         lstPayments.Items.Clear()
@@ -258,7 +258,7 @@ Found:
         For intJ = 0 To intMaxLine - 1
             strLine = arrLines(intJ)
             ' Takes the first CLP segment whose claim ID is the selected one.
-            If InStr(strLine, "CLP*" & strPTName & "*", CompareMethod.Text) = 1 Then
+            If InStr(strLine, "CLP*" & strClaimID & "*", CompareMethod.Text) = 1 Then
                 intFound = intJ
                 Exit For
             End If

@@ -74,13 +74,13 @@ Public Class frmSetup
     Private Sub frmSetup_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.AutoScaleMode = intScaleMode
         ' Holds the stored encrypted password, then the decrypted text.
-        Dim encryptedBytes
+        Dim storedPassword
         If clearingHouseSubmitTo = SubmitTo.DentalXChange Then
             Me.Text = "Setup for DentalXChange"
             txtServerUrl.Text = strDXCServerUrl
             txtOrganizationID.Text = strDXCOrganizationID
             txtUserID.Text = strDXCUserID
-            encryptedBytes = strDXCPassword
+            storedPassword = strDXCPassword
             ' No need for testing here
             cmdTest.Hide()
         ElseIf clearingHouseSubmitTo = SubmitTo.DxcPortal Then
@@ -88,7 +88,7 @@ Public Class frmSetup
             txtServerUrl.Text = strDXCPortalServerUrl
             txtOrganizationID.Text = strDXCPortalOrganizationID
             txtUserID.Text = strDXCPortalUserID
-            encryptedBytes = strDXCPortalPassword
+            storedPassword = strDXCPortalPassword
             ' Only the Change Healthcare login keeps the Test button.
             cmdTest.Hide()
         Else
@@ -96,21 +96,21 @@ Public Class frmSetup
             txtServerUrl.Text = strServerUrl
             txtOrganizationID.Text = strOrganizationID
             txtUserID.Text = strUserID
-            encryptedBytes = strPassword
+            storedPassword = strPassword
             ' The one form serves every login, so the button hidden for another one comes back.
             cmdTest.Show()
         End If
         ' An empty stored password skips decryption. If decryption fails, such as on another
         ' machine, the field is blanked so the user types it again.
-        If encryptedBytes.Length > 0 Then
+        If storedPassword.Length > 0 Then
             Try
-                encryptedBytes = MachineSpecificDecrypt(encryptedBytes)
+                storedPassword = MachineSpecificDecrypt(storedPassword)
             Catch ex As Exception
                 MsgBox("Could not decrypt existing password, please enter the password again", MsgBoxStyle.Information)
-                encryptedBytes = ""
+                storedPassword = ""
             End Try
         End If
-        txtPassword.Text = encryptedBytes
+        txtPassword.Text = storedPassword
     End Sub
 
     Private Sub cmdTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdTest.Click

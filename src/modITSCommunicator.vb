@@ -526,7 +526,7 @@ ErrorHandler:
         intErrLine = 30
         ShowProcess("Setting configuration options...")
 
-        Dim errorMessage As String = ""
+        Dim receiveFile As String = ""
         If submitTo = [Enum].SubmitTo.Dental Then
             SubmitOptions.ServerUrl = GetServerURL(submitTo)
             SubmitOptions.OrganizationId = GetOrganizationID(submitTo)
@@ -536,8 +536,8 @@ ErrorHandler:
             SubmitOptions.ReceiveType = receivingType
         ElseIf submitTo = [Enum].SubmitTo.Medical Then
             SubmitOptions.MessageType = "ERA"
-            errorMessage = strTempFilesFolder & "\ERAReport.tmp"
-            SubmitOptions.ReceiveFile = errorMessage
+            receiveFile = strTempFilesFolder & "\ERAReport.tmp"
+            SubmitOptions.ReceiveFile = receiveFile
         End If
         SubmitOptions.UserId = strITSUserID
         SubmitOptions.Password = strITSPassword
@@ -603,9 +603,9 @@ ErrorHandler:
                         ' For Medical, the ERA temp file named as ReceiveFile must exist after
                         ' Submit. If it is missing, the function returns False without touching
                         ' recvfile.zip.
-                        If FileIO_FileExists(errorMessage) = False Then
-                            ShowProcess("Unable to locate " & FileIO_FileNameOf(errorMessage) & "!")
-                            MsgBox("Unable to locate " & FileIO_FileNameOf(errorMessage) & ", the program can not continue!", MsgBoxStyle.Exclamation)
+                        If FileIO_FileExists(receiveFile) = False Then
+                            ShowProcess("Unable to locate " & FileIO_FileNameOf(receiveFile) & "!")
+                            MsgBox("Unable to locate " & FileIO_FileNameOf(receiveFile) & ", the program can not continue!", MsgBoxStyle.Exclamation)
                             Return blnSuccess
                         End If
 
@@ -619,7 +619,7 @@ ErrorHandler:
                         ' raw download is kept. If it is missing, HandleArchiveFile only logs
                         ' that.
                         HandleArchiveFile(strApplicationFolder & "\recvfile.zip", strReceivedFilesFolder, "ERAReport.zip")
-                        HandleDeleteFile(errorMessage)
+                        HandleDeleteFile(receiveFile)
                     End If
 
                     If submitTo = [Enum].SubmitTo.Dental Then
