@@ -39,9 +39,8 @@ Public Class frmClaimParser
         If blnFormLoaded = False Then
             blnFormLoaded = True
             ' Activated fires every time the form regains focus, so the flag limits parsing to the
-            ' first activation after the form is shown. The test reads as "strFileToParse is not
-            ' empty".
-            If strFileToParse = "" = False Then
+            ' first activation after the form is shown.
+            If strFileToParse <> "" Then
                 Call ParseDataFile(strFileToParse)
             End If
         End If
@@ -116,7 +115,7 @@ Public Class frmClaimParser
                 End If
             Loop Until intTempPos = 0
             'Test for blank lines
-            If Trim(strNewData) = "" = False Then
+            If Trim(strNewData) <> "" Then
                 lngLineNumber = lngLineNumber + 1
                 'Add to listview
                 Call AddOneListViewItem(objListView, {CStr(intRecordCount), FormatNumber(lngLineNumber, 0), strNewData})
@@ -151,10 +150,10 @@ ErrorHandler:
         Dim strFile As String = ""
         Dim objFileDiag As OpenFileDialog = Nothing
 
-        If strFile = "" = True Then
+        If strFile = "" Then
             objFileDiag = New OpenFileDialog
             'set start path
-            If strLastFolder = "" = True Then
+            If strLastFolder = "" Then
                 'No folder set remember, set to application folder
                 strLastFolder = strApplicationFolder
             End If
@@ -169,7 +168,7 @@ ErrorHandler:
                 'Have filename
                 strFile = objFileDiag.FileName
                 'Test if filename is OK
-                If strFile = "" = True Then
+                If strFile = "" Then
                     Exit Sub
                 End If
                 ' The folder is remembered so the next Open dialog starts there.
@@ -238,13 +237,13 @@ ErrorHandler:
     Private Sub itmFind_Click(sender As Object, e As System.EventArgs) Handles itmFind.Click
         Dim strValue As String = ""
 
-        If objListView.Items.Count = 0 = False Then
+        If objListView.Items.Count <> 0 Then
             'Position list on top
             objListView.Items(0).Selected = True
             objListView.EnsureVisible(0)
 
             strValue = InputBox("Find", "Search", "")
-            If strValue = "" = False Then
+            If strValue <> "" Then
                 Dim intCount As Integer = 0
                 'Reset all items
                 For intCount = 0 To objListView.Items.Count - 1
@@ -265,7 +264,7 @@ ErrorHandler:
     Private Sub itmFindNext_Click(sender As Object, e As System.EventArgs) Handles itmFindNext.Click
 
         'Test if there is any search done
-        If strSearch = "" = True Then
+        If strSearch = "" Then
             'Set focus on find by calling itmFind_Click
             Call itmFind_Click(Nothing, Nothing)
         Else
@@ -298,14 +297,14 @@ ErrorHandler:
             'Get listview item
             intSelection = objListView.SelectedItems(intCount).Index
             'Add separator (if not first line)
-            If strClip = "" = False Then
+            If strClip <> "" Then
                 strClip = strClip & vbNewLine
             End If
             'Data is loaded into the third column
             strClip = strClip & objListView.Items(intSelection).SubItems(2).Text
         Next
 
-        If strClip = "" = False Then
+        If strClip <> "" Then
             ' SetText replaces the clipboard content with the DATA column of the selected lines.
             Clipboard.Clear()
             Clipboard.SetText(strClip)
@@ -393,7 +392,7 @@ ErrorHandler:
     Private Sub objListView_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles objListView.SelectedIndexChanged
         Dim intPosition As Integer = 0
 
-        If objListView.SelectedItems.Count = 0 = False Then
+        If objListView.SelectedItems.Count <> 0 Then
             intPosition = objListView.SelectedItems(0).Index
             ' Clicking a line makes the next search start from that line.
             intStart = intPosition

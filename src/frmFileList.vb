@@ -71,11 +71,7 @@ Public Class frmFileList
 
         FILEIO_GetFileListing(strRootFolder, strFiles, intFileCount, "")
 
-        If strRootFolder = strUploadFilesFolder Then
-            'Upload files folder
-        Else
-            'Archive folders
-        End If
+        ' Perform archive is offered for the archive folders, not for the upload files folder.
         itmToolsSeparator2.Visible = (strRootFolder <> strUploadFilesFolder)
         itmPerformArchive.Visible = (strRootFolder <> strUploadFilesFolder)
 
@@ -154,7 +150,7 @@ Public Class frmFileList
         Dim strFiles() As String = Nothing
         Dim intFileCount As Integer = 0
         Dim intFile As Integer = 0
-        Dim strFileName As String = CStr(0)
+        Dim strFileName As String = ""
         Dim strDisplayFileName As String = ""
 
         objProgress.Value = 0
@@ -251,7 +247,7 @@ Public Class frmFileList
         Dim strFiles() As String = Nothing
         Dim intFileCount As Integer = 0
         Dim intFile As Integer = 0
-        Dim strFileName As String = CStr(0)
+        Dim strFileName As String = ""
         Dim strLine As String = ""
 
         strSearch = InputBox("Search for what?", "Find files with name that contains...", "")
@@ -342,7 +338,7 @@ Public Class frmFileList
 
     Private Sub itmViewInClaimParser_Click(sender As Object, e As EventArgs) Handles itmViewInClaimParser.Click
         If objTreeView.SelectedNode IsNot Nothing Then
-            Call HandleOpenInClaimParser((Trim(objTreeView.SelectedNode.Tag)))
+            Call HandleOpenInClaimParser(Trim(objTreeView.SelectedNode.Tag))
         End If
     End Sub
 

@@ -20,7 +20,7 @@ Public Class frmMerger
         ' Segments end with "~", so each array entry is one segment. Line breaks between segments
         ' are removed first, and spaces around a segment are dropped by the Trim below.
         strLines = Split(Replace(Replace(File.ReadAllText(strFileName), vbCr, ""), vbLf, ""), "~")
-        For i = 0 To UBound(strLines) + 1 - 1
+        For i = 0 To UBound(strLines)
             strLine = Trim(strLines(i))
             boolDoIt = False
             ' A segment can start with only one of the two prefixes, so at most one branch sets

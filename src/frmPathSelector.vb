@@ -25,7 +25,7 @@ Public Class frmPathSelector
 
             ' Preselects the folder named for the current month ("yyyy-MM"); if several match, the
             ' last one visited stays selected.
-            If objNode.Text = CStr(Now.Date.ToString("yyyy-MM")) Then
+            If objNode.Text = Now.Date.ToString("yyyy-MM") Then
                 objTreeView.SelectedNode = objNode
             End If
 

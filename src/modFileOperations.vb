@@ -15,7 +15,7 @@ Public Module modFileOperations
 
         ' The second argument is True only for OpenForAppend. OpenForOuput creates the file or
         ' empties an existing one.
-        objFile = New StreamWriter(strFilename, CType(enumOpenMethod = FileIO_Operations.OpenForAppend, Boolean))
+        objFile = New StreamWriter(strFilename, enumOpenMethod = FileIO_Operations.OpenForAppend)
 
         FileIO_OpenFileForWrite = True
 
@@ -86,7 +86,7 @@ ErrHandler:
         ' ReadLine returns Nothing at the end of the stream, so False marks end of file. An empty
         ' line returns "" and still counts as True.
         strDataChunk = objFile.ReadLine
-        FileIO_ReadFile = CBool(strDataChunk IsNot Nothing)
+        FileIO_ReadFile = (strDataChunk IsNot Nothing)
 
         Exit Function
 
@@ -176,7 +176,7 @@ ErrHandler:
 
         ' Reaching this line means no error was raised, so a folder that already existed also
         ' returns True.
-        FileIO_CreateFolder = CBool(Err.Number = 0)
+        FileIO_CreateFolder = (Err.Number = 0)
 
         Exit Function
 
@@ -195,7 +195,7 @@ ErrHandler:
 
         End If
 
-        FileIO_DeleteFolder = CBool(Err.Number = 0)
+        FileIO_DeleteFolder = (Err.Number = 0)
 
         Exit Function
 
@@ -379,7 +379,7 @@ ErrHandler:
 
         ' True only when there are no files and no subfolders. A missing folder raises an error to
         ' the caller.
-        FileIo_FolderEmpty = CBool(lngFolders = 0 And lngFiles = 0)
+        FileIo_FolderEmpty = (lngFolders = 0 And lngFiles = 0)
 
     End Function
     ''' <summary>
@@ -407,7 +407,7 @@ ErrHandler:
             ReDim strFileList(0)
             lngFileCount = 0
         End If
-        colFiles = CType((New System.IO.DirectoryInfo(strRootFolder)).GetFiles(), System.IO.FileInfo())
+        colFiles = (New System.IO.DirectoryInfo(strRootFolder)).GetFiles()
         If colFiles.Length > 0 Then
             For Each objFile In colFiles
                 strCurrentFile = objFile.Name
@@ -465,7 +465,7 @@ ErrHandler:
         Next
         colFiles = Nothing
         strCurrentFile = ""
-        colFiles = CType((New System.IO.DirectoryInfo(strRootFolder)).GetFiles(), System.IO.FileInfo())
+        colFiles = (New System.IO.DirectoryInfo(strRootFolder)).GetFiles()
         If colFiles.Length > 0 Then
             For Each objFile In colFiles
                 strCurrentFile = objFile.Name
@@ -501,9 +501,6 @@ ErrHandler:
 
     End Sub
     Public Function FILEIO_VersionInfo(strFileName As String) As String
-
-        Dim fvi As FileVersionInfo
-        fvi = FileVersionInfo.GetVersionInfo(strFileName)
 
         ' FileVersion is Nothing when the file has no version resource.
         FILEIO_VersionInfo = FileVersionInfo.GetVersionInfo(strFileName).FileVersion

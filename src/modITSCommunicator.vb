@@ -435,7 +435,7 @@ ErrorHandler:
             ' Each line is "description,user id,password", and the callee trims the values. Blank
             ' lines and lines starting with "#" are skipped. Exactly three fields are required, so
             ' a password containing a comma rejects the line.
-            For intLoop = 0 To UBound(arrUserList) + 1 - 1
+            For intLoop = 0 To UBound(arrUserList)
 
                 strCurrentRow = arrUserList(intLoop)
                 If Left(strCurrentRow, 1) <> "#" Then
@@ -693,7 +693,7 @@ ErrorHandler:
         ' Collects lines from the one holding "(CP-O-NOA-P)" (any case) up to, but not including,
         ' the next line with a form feed. Blocks are separated by a line of 80 "#".
         arrAllLines = Split(File.ReadAllText(strSource), vbCrLf)
-        For intLineCounter = 0 To UBound(arrAllLines) + 1 - 1
+        For intLineCounter = 0 To UBound(arrAllLines)
             strLine = arrAllLines(intLineCounter)
             If InStr(strLine, "(CP-O-NOA-P)", CompareMethod.Text) > 0 Then
                 blnContinue = True
@@ -788,7 +788,7 @@ ErrorHandler:
 
                 ' A report is counted only if a file exists at the name reserved before the call.
                 If FileIO_FileExists(strReportFile) Then
-                    eobFileNames.Add(New String(CType(Path.GetFileName(strReportFile), Char())))
+                    eobFileNames.Add(Path.GetFileName(strReportFile))
                     intEOBReports += 1
                     ShowProcess("Saved : " & FileIO_FileNameOf(strReportFile))
                     If blnExtractNOAReports Then
@@ -895,7 +895,7 @@ ErrorHandler:
         arrAllSegments = Split(strClaimFileBuffer, "~")
         strClaimFileBuffer = ""
 
-        For intSegmentLoop = 0 To UBound(arrAllSegments) + 1 - 1
+        For intSegmentLoop = 0 To UBound(arrAllSegments)
             strEachSegment = arrAllSegments(intSegmentLoop)
             ' // Do Replace here.
             If InStr(strEachSegment, "NM1*PR*2*", CompareMethod.Text) = 1 Then

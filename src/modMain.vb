@@ -172,8 +172,6 @@ Module modMain
     ''' characters as were actually read.
     ''' </summary>
     Public Function ReadStringChunk(ByRef objReader As System.IO.BinaryReader, ByVal intLength As Integer) As String
-        Dim strBuffer(intLength) As Byte
-
         Return BytesToString(objReader.ReadBytes(intLength))
     End Function
 
