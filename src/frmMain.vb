@@ -38,7 +38,7 @@ Public Class frmMain
     If (strServerUrl = "" Or strOrganizationID = "" Or strUserID = "" Or strPassword = "") Then
       Me.Show()
       MsgBox("You must first enter ITS Credentials before using the program!", vbExclamation)
-      frmSetup.SetClearingHouse(0)
+      frmSetup.SetClearingHouse(SubmitTo.ChangeHealthcare)
       frmSetup.ShowDialog()
       If blnDidCancel Then
         Return False
@@ -52,7 +52,7 @@ Public Class frmMain
     If (strDXCServerUrl = "" Or strDXCOrganizationID = "" Or strDXCUserID = "" Or strDXCPassword = "") Then
       Me.Show()
       MsgBox("You must first enter ITS Credentials for DentalXChange before using the program!", vbExclamation)
-      frmSetup.SetClearingHouse(1)
+      frmSetup.SetClearingHouse(SubmitTo.DentalXChange)
       frmSetup.ShowDialog()
       If blnDidCancel Then
         Return False
@@ -66,7 +66,7 @@ Public Class frmMain
     If (strDXCPortalServerUrl = "" Or strDXCPortalOrganizationID = "" Or strDXCPortalUserID = "" Or strDXCPortalPassword = "") Then
       Me.Show()
       MsgBox("You must first enter ITS Credentials for DentalExchange Portal before using the program!", vbExclamation)
-      frmSetup.SetClearingHouse(2)
+      frmSetup.SetClearingHouse(SubmitTo.DentalXChangePortal)
       frmSetup.ShowDialog()
       If blnDidCancel Then
         Return False
@@ -314,10 +314,10 @@ Public Class frmMain
     itmOpenInClaimParser.Checked = objMyINI.ReadTrueBoolean("OPTIONS", "OPEN_IN_PARSER", False)
 
     ' Only 1 (daily) and 2 (weekly) are valid; any other stored value falls back to daily.
-    intRemitFolderOption = objMyINI.ReadInteger("OPTIONS", "RemitFolderOption", 1)
-    If (intRemitFolderOption < 1 Or intRemitFolderOption > 2) Then intRemitFolderOption = 1
-    itmRemittanceByDay.Checked = (intRemitFolderOption = 1)
-    itmRemittanceByWeek.Checked = (intRemitFolderOption = 2)
+    intRemitFolderOption = objMyINI.ReadInteger("OPTIONS", "RemitFolderOption", enumRemitFolderOption.rfoFULLDATE)
+    If (intRemitFolderOption < enumRemitFolderOption.rfoFULLDATE Or intRemitFolderOption > enumRemitFolderOption.rfoWEEKLY) Then intRemitFolderOption = enumRemitFolderOption.rfoFULLDATE
+    itmRemittanceByDay.Checked = (intRemitFolderOption = enumRemitFolderOption.rfoFULLDATE)
+    itmRemittanceByWeek.Checked = (intRemitFolderOption = enumRemitFolderOption.rfoWEEKLY)
 
     submitToDental = objMyINI.ReadInteger("OPTIONS", "CLEARING_HOUSE_DENTAL", SubmitTo.DentalXChange)
     submitToMedical = objMyINI.ReadInteger("OPTIONS", "CLEARING_HOUSE_MEDICAL", SubmitTo.DentalXChange)
@@ -1631,15 +1631,15 @@ PopulateUploadFileDataBad:
     itmRemittanceByDay.Checked = True
     itmRemittanceByWeek.Checked = False
     ' 1 means daily and 2 means weekly, the same range accepted at load.
-    objMyINI.WriteInteger("OPTIONS", "RemitFolderOption", 1)
-    intRemitFolderOption = 1
+    objMyINI.WriteInteger("OPTIONS", "RemitFolderOption", enumRemitFolderOption.rfoFULLDATE)
+    intRemitFolderOption = enumRemitFolderOption.rfoFULLDATE
   End Sub
 
   Private Sub itmRemittanceByWeek_Click(sender As Object, e As EventArgs) Handles itmRemittanceByWeek.Click
     itmRemittanceByWeek.Checked = True
     itmRemittanceByDay.Checked = False
-    objMyINI.WriteInteger("OPTIONS", "RemitFolderOption", 2)
-    intRemitFolderOption = 2
+    objMyINI.WriteInteger("OPTIONS", "RemitFolderOption", enumRemitFolderOption.rfoWEEKLY)
+    intRemitFolderOption = enumRemitFolderOption.rfoWEEKLY
   End Sub
 
   Private Sub itmExtractNOAReports_Click(sender As Object, e As EventArgs) Handles itmExtractNOAReports.Click
