@@ -1,8 +1,8 @@
 Imports System.IO
 
 ''' <summary>
-''' Main form. It rewrites a claim file segment by segment and saves the result next to the original
-''' as a "-Modified.txt" copy. The original file is left unchanged.
+''' Tools > Fix Ordering Provider. It rewrites a claim file segment by segment and saves the result
+''' next to the original as a "-Modified.txt" copy. The original file is left unchanged.
 ''' </summary>
 Public Class frmFixOrderingProvider
 
